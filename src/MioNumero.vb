@@ -219,7 +219,7 @@ Public Class MioNumero
         ' Modulus of a^b in polar terms: |a|^(|b|·cos φb) · e^(−φa·|b|·sin φb), which is the real
         ' part of b·ln(a) exponentiated.
         t.modulus = a.modulus ^ (b.modulus * subs1) * subs2 ^ (-a.amplitude * b.modulus * subs3)
-        t.amplitude = b.modulus * Math.Sin(-1 * b.amplitude) * Math.Log(a.modulus) - a.amplitude * b.modulus * subs1
+        t.amplitude = b.modulus * Math.Sin(b.amplitude) * Math.Log(a.modulus) + a.amplitude * b.modulus * subs1
         t.amplitude = t.amplitude Mod (PI * 2)
 
         t.rval = t.modulus * Math.Cos(t.amplitude)
