@@ -609,6 +609,7 @@ Public Class FrmCalcolatrice
     End Sub
 
     Private Sub btnUguale_Click(sender As Object, e As System.EventArgs) Handles btnUguale.Click
+        txtEspressione.Select()
         ' Nessuna espressione.
         If txtEspressione.Text.Length = 0 Then
             Exit Sub

@@ -49,8 +49,10 @@ Public Class LavoriTest
     <Fact>
     Sub ContinuaDalRisultato()
         Using f As FrmCalcolatrice = Apri()
-            Digita(f, "7*6=")
+            Digita(f, "7*6")
+            Invio(f)
             Assert.Equal("42", C(f, "LabelRisultato").Text)
+            Assert.Same(C(f, "txtEspressione"), f.ActiveControl)
             Digita(f, "+8=")
             Assert.Equal("42+8=", C(f, "txtEspressione").Text)
             Assert.Equal("50", C(f, "LabelRisultato").Text)
