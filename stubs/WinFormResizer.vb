@@ -4,8 +4,6 @@
 ' reference ones, and their fonts by the same factor times ReferenceDpi over the screen's DPI,
 ' rounded down to whole pixels so that the text still fits inside its scaled control.
 Imports System.ComponentModel
-Imports System.Drawing
-Imports System.Windows.Forms
 
 Namespace FengariSystem.Windows.Forms
 
