@@ -80,7 +80,7 @@ Public Class FrmCalcolatrice
                 PosizioneStringa = PosizioneStringa + 1
             End While
         Else
-            If (Not OperazioneValida) = 0 Then
+            If OperazioneValida <> 0 Then
                 Exit Sub
             End If
             LabelRisultato.Text = "Espressione non valida"
@@ -175,10 +175,15 @@ Public Class FrmCalcolatrice
     End Function
 
     ''' <summary>
-    ''' Operand of a square or root: a bracket group without its own squaring, else a plain number.
+    ''' Operand of a square or root: a bracket group without its own squaring, a root, else a plain
+    ''' number.
     ''' </summary>
     Private Sub eval10(ByRef x As MioNumero)
         If eval11(x) Then
+            Return
+        End If
+        If StringaDaAnalizzare(PosizioneStringa) = "Q"c Then
+            power(x)
             Return
         End If
         atom(x)
@@ -464,7 +469,10 @@ Public Class FrmCalcolatrice
             Arry3(1) = ""
         End If
 
-        ' Padding.
+        ' Padding. The result is padded too where an operand is wider, as in 100 - 99 = 1.
+        Do While Arry3(0).Length < Arry1(0).Length Or Arry3(0).Length < Arry2(0).Length
+            Arry3(0) = " " & Arry3(0)
+        Loop
         For i = Arry1(0).Length To Arry3(0).Length
             Arry1(0) = " " & Arry1(0)
         Next

@@ -11,6 +11,7 @@ Public Class RegoleTest
     <InlineData("-3²", "-9")>
     <InlineData("(2+3)²", "25")>
     <InlineData("√(9+7)", "4")>
+    <InlineData("√√16", "2")>
     <InlineData("3,25*2", "6,5")>
     Sub Analizzatore(ByVal espressione As String, ByVal atteso As String)
         Using f As FrmCalcolatrice = Apri()
