@@ -377,8 +377,8 @@ Public Class FrmCalcolatrice
                 x = NumeroArrotondato(x)
             End If
 
-            PrimoNumeroDoubleSingleFormattato = CDbl(x)
-            SecondoNumeroDoubleSingleFormattato = CDbl(product)
+            PrimoNumeroDoubleSingleFormattato = x
+            SecondoNumeroDoubleSingleFormattato = product
 
             If PivSegno = "*"c Then  '  moltiplicazione
                 x *= product
@@ -388,7 +388,7 @@ Public Class FrmCalcolatrice
                     x = NumeroArrotondato(x)
                 End If
 
-                RisultatoDoubleSingleFormattato = CDbl(x)
+                RisultatoDoubleSingleFormattato = x
                 MiaOperazione = Operazione.Moltiplicazione
 
                 If Not OperazioniInColonna Then
@@ -398,7 +398,7 @@ Public Class FrmCalcolatrice
                         .AppendText(ControlChars.CrLf & ControlChars.CrLf)
                     End With
                 Else ' Operazione in colonna.
-                    ScriviOperazioneInColonna(NumeroFormattato(CType(PrimoNumeroDoubleSingleFormattato, MioNumero)).Trim, NumeroFormattato(CType(SecondoNumeroDoubleSingleFormattato, MioNumero)).Trim, NumeroFormattato(CType(RisultatoDoubleSingleFormattato, MioNumero)).Trim, "x")
+                    ScriviOperazioneInColonna(NumeroFormattato(PrimoNumeroDoubleSingleFormattato).Trim, NumeroFormattato(SecondoNumeroDoubleSingleFormattato).Trim, NumeroFormattato(RisultatoDoubleSingleFormattato).Trim, "x")
                 End If
 
             End If
@@ -410,7 +410,7 @@ Public Class FrmCalcolatrice
                     x = NumeroArrotondato(x)
                 End If
 
-                RisultatoDoubleSingleFormattato = CDbl(x)
+                RisultatoDoubleSingleFormattato = x
                 MiaOperazione = Operazione.Divisione
 
                 If Not OperazioniInColonna Then
@@ -420,7 +420,7 @@ Public Class FrmCalcolatrice
                         .AppendText(ControlChars.CrLf & ControlChars.CrLf)
                     End With
                 Else ' Operazione in colonna.
-                    ScriviOperazioneInColonna(NumeroFormattato(CType(PrimoNumeroDoubleSingleFormattato, MioNumero)).Trim, NumeroFormattato(CType(SecondoNumeroDoubleSingleFormattato, MioNumero)).Trim, NumeroFormattato(CType(RisultatoDoubleSingleFormattato, MioNumero)).Trim, ":")
+                    ScriviOperazioneInColonna(NumeroFormattato(PrimoNumeroDoubleSingleFormattato).Trim, NumeroFormattato(SecondoNumeroDoubleSingleFormattato).Trim, NumeroFormattato(RisultatoDoubleSingleFormattato).Trim, ":")
                 End If
 
             End If
@@ -445,7 +445,7 @@ Public Class FrmCalcolatrice
 
         ' Separazione parte intera ed in decimale prima stringa.
         If InStr(Stringa1, ",") > 0 Then
-            Arry1 = Stringa1.Split(CChar(","))
+            Arry1 = Stringa1.Split(","c)
         Else
             Arry1(0) = Stringa1
             Arry1(1) = ""
@@ -454,7 +454,7 @@ Public Class FrmCalcolatrice
         ' Separazione parte intera ed in decimale seconda stringa.
         ReDim Arry2(1)
         If InStr(Stringa2, ",") > 0 Then
-            Arry2 = Stringa2.Split(CChar(","))
+            Arry2 = Stringa2.Split(","c)
         Else
             Arry2(0) = Stringa2
             Arry2(1) = ""
@@ -463,7 +463,7 @@ Public Class FrmCalcolatrice
         ' Separazione parte intera ed in decimale terza stringa.
         ReDim Arry3(1)
         If InStr(Stringa3, ",") > 0 Then
-            Arry3 = Stringa3.Split(CChar(","))
+            Arry3 = Stringa3.Split(","c)
         Else
             Arry3(0) = Stringa3
             Arry3(1) = ""
@@ -585,7 +585,7 @@ Public Class FrmCalcolatrice
                         .AppendText(ControlChars.CrLf & ControlChars.CrLf)
                     End With
                 Else ' Operazione in colonna.
-                    ScriviOperazioneInColonna(NumeroFormattato(CType(PrimoNumeroDoubleSingle, MioNumero)).Trim, NumeroFormattato(CType(SecondoNumeroDoubleSingle, MioNumero)).Trim, NumeroFormattato(CType(RisultatoDoubleSingle, MioNumero)).Trim, "+")
+                    ScriviOperazioneInColonna(NumeroFormattato(PrimoNumeroDoubleSingle).Trim, NumeroFormattato(SecondoNumeroDoubleSingle).Trim, NumeroFormattato(RisultatoDoubleSingle).Trim, "+")
                 End If
             End If
 
@@ -608,7 +608,7 @@ Public Class FrmCalcolatrice
                         .AppendText(ControlChars.CrLf & ControlChars.CrLf)
                     End With
                 Else ' Operazione in colonna.
-                    ScriviOperazioneInColonna(NumeroFormattato(CType(PrimoNumeroDoubleSingle, MioNumero)).Trim, NumeroFormattato(CType(SecondoNumeroDoubleSingle, MioNumero)).Trim, NumeroFormattato(CType(RisultatoDoubleSingle, MioNumero)).Trim, "-")
+                    ScriviOperazioneInColonna(NumeroFormattato(PrimoNumeroDoubleSingle).Trim, NumeroFormattato(SecondoNumeroDoubleSingle).Trim, NumeroFormattato(RisultatoDoubleSingle).Trim, "-")
                 End If
             End If
 
