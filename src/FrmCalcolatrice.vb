@@ -780,8 +780,7 @@ Public Class FrmCalcolatrice
             Dim Patterns As String = "0123456789,"
             Dim xPattern As Boolean = False
             Dim k As Integer = 1
-            ' 11 is the length of Patterns.
-            For k = 1 To 11
+            For k = 1 To Patterns.Length
                 If (Stringa2 = Mid(Patterns, k, 1)) Then
                     xPattern = True
                 End If
