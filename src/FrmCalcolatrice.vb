@@ -17,7 +17,7 @@ Public Class FrmCalcolatrice
     ''' <summary>
     ''' During evaluation it always ends with "=", which stops every scanning loop.
     ''' </summary>
-    Private StringaDaAnalizzare As String = New String("") ' espressione completa da analizzare !
+    Private StringaDaAnalizzare As String = "" ' espressione completa da analizzare !
 
     Public Enum Operazione As Integer
         Addizione       ' 0
@@ -112,7 +112,6 @@ Public Class FrmCalcolatrice
         Dim Operazione As String
         Dim OldNumber As MioNumero
         Dim SecondoNumero As MioNumero
-        Dim Operatore As String
         ' Each "^" comes from a "²". The exponent is parsed by eval9 as a sign, number or bracket,
         ' and the log line always shows it as "²".
         While StringaDaAnalizzare(PosizioneStringa) = "^"
@@ -156,7 +155,6 @@ Public Class FrmCalcolatrice
             If LimitaA3Decimali = True Then
                 x = NumeroArrotondato(x)
             End If
-            Operatore = " √"
             Operazione = Operazione & NumeroFormattato(x)
             With TextBoxDeclina
                 .SelectionFont = MioFontStandard
